@@ -17,7 +17,7 @@ Public Class frmDetail
 
     Public Shared Sub ConsultArtManques()
         ' Using disposes the form when the modal dialog closes.
-        Using frm As New frmMissedSales
+        Using frm As New frmCaisseMissedSales
             frm.ShowDialog()
         End Using
     End Sub
