@@ -76,11 +76,12 @@ Public Class MissedSalesTests
     <Fact>
     Public Sub AddingAKnownCodeSavesAndListsIt()
         AddRow(1, 1, Today.AddHours(10))
-        Dim rows As String = Nothing
+        Dim rows As String = Nothing, start As Date = Now.AddSeconds(-1)
         Drive(AddressOf frmCaisse2.MissedSales, _
               Sub(f) Click(f, "btAdd"), Sub(f) Answer(f, "3760000000024"), Sub(f) rows = Shown(f))
-        Assert.Equal(1, Sql("SELECT COUNT(*) FROM MissedSale WHERE idArt = 2 AND idMag = 1 AND date >= @p0", Today))
-        Assert.Equal("1 10:00;2 " & Now.ToShortTimeString, rows)
+        Assert.StartsWith("1 10:00;2 ", rows)
+        Assert.Equal(1, Sql("SELECT COUNT(*) FROM MissedSale WHERE idArt = 2 AND idMag = 1 AND date >= @p0" & _
+                            " AND DATE_FORMAT(date, '%H:%i') = @p1", start, rows.Substring(10)))
     End Sub
 
     <Fact>
