@@ -1,4 +1,5 @@
 Imports Syvoza.slBase.extDefs
+Imports Syvoza.slCommun
 Imports extMissedSales.My.Resources
 Imports System.Windows.Forms
 
@@ -21,7 +22,7 @@ Public Class frmCaisse2
                 frm.ShowDialog()
             End Using
         Catch ex As Exception
-
+            SyvozaMessage.Show(ex.Message, "Erreur")
         End Try
     End Sub
 

@@ -72,8 +72,7 @@ Public Class frmCaisseMissedSales
     Private Sub btAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdd.Click
         Dim code As String = cTools.GetInput("Entrez le code de l'article manqué", 13)
         Try
-            ' Zero is refused like text. Any exception in this block, including from the save,
-            ' shows the format message below.
+            ' Zero is refused like text. A failed save is undone and its error shown below.
             If Not cTools.IsInteger(code) OrElse CLng(code) = 0 Then
                 SyvozaMessage.Show("Code invalide", "Erreur")
                 Exit Sub
@@ -92,7 +91,8 @@ Public Class frmCaisseMissedSales
                 ProcessStartSearch()
             End If
         Catch ex As Exception
-            SyvozaMessage.Show("Format de code invalide", "Erreur")
+            DSVenteManquee.RejectChanges()
+            SyvozaMessage.Show(ex.Message, "Erreur")
         End Try
 
     End Sub

@@ -1,5 +1,5 @@
-' Stand-ins for the ComponentOne controls (C1.Win.*) that the dialog's designer uses: only the
-' members it reaches, on plain Windows Forms controls.
+' Stand-ins for the ComponentOne controls (C1.Win.*) that the dialog's designer uses, on plain
+' Windows Forms controls.
 Imports System.ComponentModel
 
 Namespace C1.Win.C1FlexGrid

@@ -28,8 +28,7 @@ Public Class MissedSalesTests
         Sql("INSERT INTO MissedSale (idArt, idMag, date) VALUES (@p0, @p1, @p2)", idArt, idMag, time)
     End Sub
 
-    ' Calls open, which shows a modal dialog, while a timer runs each step, one a tick, on the form
-    ' on top, then closes it.
+    ' Calls open, a modal dialog, while a timer runs one step a tick on the top form, then closes it.
     Private Shared Sub Drive(ByVal open As Action, ByVal ParamArray steps As Action(Of Form)())
         Dim i As Integer = 0
         Using t As New Timer With {.Interval = 300}
