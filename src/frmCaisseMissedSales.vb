@@ -55,7 +55,7 @@ Public Class frmCaisseMissedSales
         For i As Integer = 0 To dvMissedSale.Count - 1
             ' Fraction done before this row, e.g. row 5 of 10 gives 0.5. With no rows the loop is
             ' skipped, so there is no division by zero.
-            StepProgressBar(CDbl(i) / dvMissedSale.Count)
+            StepProgressBar(i / dvMissedSale.Count)
             Dim row As C1DataRow = dvMissedSale(i)
 
             With fgResult.Rows.Add
